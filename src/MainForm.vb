@@ -664,8 +664,8 @@ Public Class MainForm
         Dim vVariableName As String
 
         ' Sections are written from the last key to the first. The letters fall with the key
-        ' number (key 1 gives S and T, key 2 gives Q and R), so the written order stays
-        ' alphabetical, for example Q, R, S, T for two keys.
+        ' number (key 1 gives U and V, key 2 gives S and T), so the written order stays
+        ' alphabetical, for example S, T, U, V for two keys.
         For i = _NumberOfKeys To 1 Step -1
             _buffer = _buffer + _SeparationLine
             vInitPrefix = GetInitPrefix(i)
@@ -1080,15 +1080,15 @@ Public Class MainForm
         vValues(4, 2) = 6
         vValues(4, 3) = 4
         vValues(4, 4) = 2
-        ' The table is read by the current key count and the key's position. With two keys, key 1
-        ' gets vValues(2, 1) = 4 and key 2 gets vValues(2, 2) = 2, which generates "VALUE 4 THRU
-        ' 9" and "VALUE 2 THRU 9".
-        Return vValues(_NumberOfKeys, vKey)
+        ' The table is read by the current key count and the key's position, both from zero. With
+        ' two keys, key 1 gets vValues(1, 0) = 6 and key 2 gets vValues(1, 1) = 3, which generates
+        ' "VALUE 6 THRU 9" and "VALUE 3 THRU 9".
+        Return vValues(_NumberOfKeys - 1, vKey - 1)
     End Function
 
     ''' <summary>
     ''' Each key's INIT section letter is read from this table by key position. GetFinishPrefix
-    ''' gives the paired FINISH letter, for example key 1 gives S-INIT and T-FINISH.
+    ''' gives the paired FINISH letter, for example key 1 gives U-INIT and V-FINISH.
     ''' </summary>
     Private Function GetInitPrefix(ByVal vKey As Integer) As String
         'Index starting from zero
@@ -1098,7 +1098,7 @@ Public Class MainForm
         vPrefixes(2) = "Q"
         vPrefixes(3) = "N"
         vPrefixes(4) = "L"
-        Return CType(vPrefixes(vKey), String)
+        Return CType(vPrefixes(vKey - 1), String)
     End Function
 
 
@@ -1110,7 +1110,7 @@ Public Class MainForm
         vPrefixes(2) = "R"
         vPrefixes(3) = "O"
         vPrefixes(4) = "M"
-        Return CType(vPrefixes(vKey), String)
+        Return CType(vPrefixes(vKey - 1), String)
     End Function
 
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
