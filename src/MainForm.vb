@@ -62,7 +62,7 @@ Public Class MainForm
             MakeFilesVisible(3, MAX_NUMBER_OF_FILES, False)
         ElseIf MergeRadioButton.Checked Or MergeWithBreakpointsRadioButton.Checked Then
             KeysGroupBox.Visible = True
-            KeysGroupBox.Visible = True
+            NumberOfBreakpointsLabel.Visible = True
             NumberOfFilesLabel.Visible = True
             NumberOfFilesNumericUpDown.Visible = True
             NumberOfBreakpointsNumericUpDown.Visible = True
@@ -799,7 +799,7 @@ Public Class MainForm
         myDialog.ShowDialog()
 
         ProgramNameTextBox.Text = myDialog.FileName
-        SaveSetting(appname:="GenCob", section:="Cobol", key:="ProgramName", setting:=myDialog.FileName)
+        SaveSetting(appname:="GenCobol", section:="General", key:="ProgramName", setting:=myDialog.FileName)
         MakeKeysVisible()
         GenerateButton.Enabled = myDialog.FileName <> ""
 
