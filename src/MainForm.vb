@@ -66,6 +66,8 @@ Public Class MainForm
             NumberOfFilesLabel.Visible = True
             NumberOfFilesNumericUpDown.Visible = True
             NumberOfBreakpointsNumericUpDown.Visible = True
+            ' Initialize sets the file count to 1 or 2 outside the merge modes, so it is read again.
+            _NumberOfFiles = CType(NumberOfFilesNumericUpDown.Value, Integer)
             ' With N files, boxes 2 to N are shown and the rest hidden. For N = 5 the second call
             ' runs from 6 to 5 and does nothing.
             MakeFilesVisible(2, CType(NumberOfFilesNumericUpDown.Value, Integer), True)
@@ -390,8 +392,6 @@ Public Class MainForm
         _buffer = _buffer + _LeadingSpaces + "        WHEN WS03-INVALID-OPEN-INPUT-FILE " & vbCrLf
         _buffer = _buffer + _LeadingSpaces + "              MOVE 'Invalid Open Input' TO " & vbCrLf
         _buffer = _buffer + _LeadingSpaces + "                         WS03-EXCEPTION-MESSAGE" & vbCrLf
-        _buffer = _buffer + _LeadingSpaces + "              MOVE '" + FileName1TextBox.Text + "' TO " & vbCrLf
-        _buffer = _buffer + _LeadingSpaces + "                         WS03-FILE-NAME" & vbCrLf
         _buffer = _buffer + _LeadingSpaces + "        WHEN WS03-EMPTY-INPUT-FILE" & vbCrLf
         _buffer = _buffer + _LeadingSpaces + "              MOVE 'Empty Input File' TO " & vbCrLf
         _buffer = _buffer + _LeadingSpaces + "                         WS03-EXCEPTION-MESSAGE" & vbCrLf
@@ -519,7 +519,7 @@ Public Class MainForm
 
         If ParallelismRadioButton.Checked Then
             _buffer = _buffer + _LeadingSpaces + "    IF I01-KEYS NOT = I02-KEYS" & vbCrLf
-            _buffer = _buffer + _LeadingSpaces + "        GO TO D-EXIT" & vbCrLf
+            _buffer = _buffer + _LeadingSpaces + "        GO TO B-EXIT" & vbCrLf
             _buffer = _buffer + _LeadingSpaces + "    END-IF." & vbCrLf
             _buffer = _buffer + _PrefixSpaces + "*     Add here your functionality **" & vbCrLf
         End If
@@ -706,6 +706,7 @@ Public Class MainForm
             vFileDescription = GetTextboxContent("FileName", i)
             _buffer = _buffer + _LeadingSpaces + "    OPEN INPUT " + vIXY + "-" + vFileDescription & vbCrLf
             _buffer = _buffer + _LeadingSpaces + "    IF NOT WS01-" + vIXY + "-NORMAL-STATUS" & vbCrLf
+            _buffer = _buffer + _LeadingSpaces + "       MOVE '" + vFileDescription + "' TO WS03-FILE-NAME" & vbCrLf
             _buffer = _buffer + _LeadingSpaces + "       SET WS03-INVALID-OPEN-INPUT-FILE TO TRUE" & vbCrLf
             _buffer = _buffer + _LeadingSpaces + "       PERFORM X-ERROR" & vbCrLf
             _buffer = _buffer + _LeadingSpaces + "    END-IF" & vbCrLf
@@ -815,11 +816,14 @@ Public Class MainForm
         vName = vTextbox.Text
         Dim vAssignLine As String
         vAssignLine = _LeadingSpaces + "    SELECT " + vFieldName + "-" + vName
-        ' The ASSIGN clause lines up at column 35 only while the SELECT text stays within 34
-        ' characters. The prefix takes 7 + 11 + 4 = 22, which leaves 12 characters for the file
-        ' name. A longer name makes the pad negative, and Space rejects a negative length with an
-        ' exception.
-        _buffer = _buffer + vAssignLine + Space(ASSIGN_POSITION - Len(vAssignLine)) + "ASSIGN TO """ + vName + """" + vbCrLf
+        ' The ASSIGN clause lines up at column 35 while the SELECT text stays within 33
+        ' characters. The prefix takes 7 + 11 + 4 = 22, which leaves 11 characters for the file
+        ' name. A longer name puts the ASSIGN clause on the next line, at the same column.
+        If Len(vAssignLine) < ASSIGN_POSITION Then
+            _buffer = _buffer + vAssignLine + Space(ASSIGN_POSITION - Len(vAssignLine)) + "ASSIGN TO """ + vName + """" + vbCrLf
+        Else
+            _buffer = _buffer + vAssignLine + vbCrLf + Space(ASSIGN_POSITION) + "ASSIGN TO """ + vName + """" + vbCrLf
+        End If
         'FILE STATUS WS01-IXX-FILE-STATUS.
         _buffer = _buffer + Space(ASSIGN_POSITION) + "FILE STATUS WS01-" + vFieldName + "-FILE-STATUS." + vbCrLf
     End Sub

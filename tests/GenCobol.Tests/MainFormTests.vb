@@ -148,9 +148,13 @@ Public Class MainFormTests
     <Fact>
     Public Sub ParallelismReadsTheSecondFileForward()
         Dim vForm As MainForm = NewFilledForm(1, 4)
+        vForm.FileName2TextBox.Text = "TRANSACTIONS2"
         Dim vText As String = Generate(vForm, vForm.ParallelismRadioButton)
         Assert.Contains("D-PARALLELISM", vText)
-        Assert.Contains("READ I02-FILE2", vText)
+        Assert.Contains("READ I02-TRANSACTIONS2", vText)
+        Assert.Contains("ASSIGN TO ""TRANSACTIONS2""", vText)
+        Assert.Contains("GO TO B-EXIT", vText)
+        Assert.DoesNotContain("GO TO D-EXIT", vText)
         Assert.DoesNotContain("I03-", vText)
     End Sub
 
