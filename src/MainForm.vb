@@ -819,11 +819,11 @@ Public Class MainForm
         ' The ASSIGN clause lines up at column 35 while the SELECT text stays within 33
         ' characters. The prefix takes 7 + 11 + 4 = 22, which leaves 11 characters for the file
         ' name. A longer name puts the ASSIGN clause on the next line, at the same column.
-        If Len(vAssignLine) < ASSIGN_POSITION Then
-            _buffer = _buffer + vAssignLine + Space(ASSIGN_POSITION - Len(vAssignLine)) + "ASSIGN TO """ + vName + """" + vbCrLf
-        Else
-            _buffer = _buffer + vAssignLine + vbCrLf + Space(ASSIGN_POSITION) + "ASSIGN TO """ + vName + """" + vbCrLf
+        If Len(vAssignLine) >= ASSIGN_POSITION Then
+            _buffer = _buffer + vAssignLine + vbCrLf
+            vAssignLine = ""
         End If
+        _buffer = _buffer + vAssignLine + Space(ASSIGN_POSITION - Len(vAssignLine)) + "ASSIGN TO """ + vName + """" + vbCrLf
         'FILE STATUS WS01-IXX-FILE-STATUS.
         _buffer = _buffer + Space(ASSIGN_POSITION) + "FILE STATUS WS01-" + vFieldName + "-FILE-STATUS." + vbCrLf
     End Sub
