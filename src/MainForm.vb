@@ -20,9 +20,6 @@ Public Class MainForm
 
     'Sequential|Merge|BreakPoints|Parallelism|Merge with breakpoints
     Private Sub SequentialRadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SequentialRadioButton.CheckedChanged
-        Dim vRadioButton As RadioButton
-
-        vRadioButton = DirectCast(sender, RadioButton)
         GenerateButton.Enabled = EnableGenerateButton()
         MakeKeysVisible()
     End Sub
@@ -295,9 +292,7 @@ Public Class MainForm
         ' points INIT sections read them.
         If BreakPointsRadioButton.Checked Or MergeWithBreakpointsRadioButton.Checked Then
             _buffer = _buffer + _LeadingSpaces + "    03 WS02-PREVIOUS." + vbCrLf
-            Dim vKeyName As String
             For i = 1 To _NumberOfKeys
-                vKeyName = GetTextboxContent("Key", i)
                 _buffer = _buffer + GenerateChapter("       05 WS02-PREVIOUS-" + GetTextboxContent("Key", i), "PIC " + GetTextboxContent("Pic", i), True)
             Next i
         End If
@@ -319,8 +314,6 @@ Public Class MainForm
     End Sub
 
     Public Sub GenerateProcedureDivision()
-        Dim vTextBoxName As String = ""
-
         _buffer = _buffer + _SeparationLine
         _buffer = _buffer + GenerateChapter("PROCEDURE", "DIVISION", True)
 
@@ -993,8 +986,6 @@ Public Class MainForm
     End Sub
 
     Private Sub MergeRadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MergeRadioButton.CheckedChanged
-        Dim vRadioButton As RadioButton
-        vRadioButton = DirectCast(sender, RadioButton)
         GenerateButton.Enabled = EnableGenerateButton()
         MakeKeysVisible()
     End Sub
