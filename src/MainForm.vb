@@ -208,12 +208,12 @@ Public Class MainForm
             _buffer = _buffer + _LeadingSpaces + "01  CO00." & vbCrLf
             _buffer = _buffer + GenerateChapter("    03 CO01-NUMBER-OF-FILES", "PIC S9(4) COMP VALUE " + CType(_NumberOfFiles, String), True)
             _buffer = _buffer + _LeadingSpaces + "    03 CO02-FILE-NUMBERS." + vbCrLf
-            Dim x As String
+            Dim vIXY As String
             For i = 1 To _NumberOfFiles
                 ' Names take the form I01 to I05. The two-digit form holds because at most
                 ' MAX_NUMBER_OF_FILES files are used.
-                x = "I0" + CType(i, String)
-                _buffer = _buffer + GenerateChapter("        05 CO02-" + x + "-FILE-NUMBER", "PIC S9(4) COMP VALUE " + CType(i, String), True)
+                vIXY = "I0" + CType(i, String)
+                _buffer = _buffer + GenerateChapter("        05 CO02-" + vIXY + "-FILE-NUMBER", "PIC S9(4) COMP VALUE " + CType(i, String), True)
             Next
             _buffer = _buffer + _SeparationLine
 
@@ -406,18 +406,18 @@ Public Class MainForm
         _buffer = _buffer + GenerateChapter("Z-FINISH", "SECTION", True)
         _buffer = _buffer + _SeparationLine
 
-        Dim vI01 As String
-        Dim vI02 As String
+        Dim vIXY As String
+        Dim vFileDescription As String
         Dim i As Integer
         _buffer = _buffer + _LeadingSpaces + "Z00." & vbCrLf
         ' Only the last CLOSE ends with a period, so all the CLOSE statements form one sentence.
         For i = 1 To _NumberOfFiles
-            vI01 = "I0" + CType(i, String)
-            vI02 = GetTextboxContent("FileName", i)
+            vIXY = "I0" + CType(i, String)
+            vFileDescription = GetTextboxContent("FileName", i)
             If i = _NumberOfFiles Then
-                _buffer = _buffer + _LeadingSpaces + "    CLOSE " + vI01 + "-" + vI02 + "." & vbCrLf
+                _buffer = _buffer + _LeadingSpaces + "    CLOSE " + vIXY + "-" + vFileDescription + "." & vbCrLf
             Else
-                _buffer = _buffer + _LeadingSpaces + "    CLOSE " + vI01 + "-" + vI02 & vbCrLf
+                _buffer = _buffer + _LeadingSpaces + "    CLOSE " + vIXY + "-" + vFileDescription & vbCrLf
             End If
         Next i
         _buffer = _buffer + _LeadingSpaces + "Z-EXIT." & vbCrLf
