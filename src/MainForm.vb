@@ -233,7 +233,7 @@ Public Class MainForm
             vD88Name = "I0" & CType(i, String)
             _buffer = _buffer + GenerateChapter("    03 SW01-" + vD88Name + "-FILE-STATUS", "PIC S9(4) COMP VALUE 0", True)
             ' VALUE 9 marks the end of file.
-            _buffer = _buffer + GenerateChapter("       88 SW01-" + vD88Name + "-END-OF-FILE", "VALUE " + CType(9, String), True)
+            _buffer = _buffer + GenerateChapter("       88 SW01-" + vD88Name + "-END-OF-FILE", "VALUE 9", True)
             If BreakPointsRadioButton.Checked Then
                 For j = 1 To _NumberOfKeys
                     ' Every key range runs up to 9, so the END-OF-FILE value 9 also ends every key
@@ -246,7 +246,7 @@ Public Class MainForm
 
         If MergeRadioButton.Checked Or MergeWithBreakpointsRadioButton.Checked Then
             _buffer = _buffer + GenerateChapter("    03 SW02-PROGRAM-STATUS", "PIC S9(4) COMP VALUE 0", True)
-            _buffer = _buffer + GenerateChapter("       88 SW02-END-OF-FILES", "VALUE " + CType(9, String), True)
+            _buffer = _buffer + GenerateChapter("       88 SW02-END-OF-FILES", "VALUE 9", True)
             For j = 1 To _NumberOfKeys
                 _buffer = _buffer + GenerateChapter("       88 SW02-END-OF-" + GetTextboxContent("Key", j), "VALUE " + CType(Get88Value(j), String) + " THRU 9", True)
             Next j
@@ -300,9 +300,9 @@ Public Class MainForm
         _buffer = _buffer + _LeadingSpaces + "    03 WS03-EXCEPTIONS." & vbCrLf
         _buffer = _buffer + GenerateChapter("       05 FILLER", "PIC X(30) VALUE ' Error No: '", True)
         _buffer = _buffer + GenerateChapter("       05 WS03-EXCEPTION-NUMBER", "PIC S99", True)
-        _buffer = _buffer + GenerateChapter("          88 WS03-INVALID-OPEN-INPUT-FILE", "VALUE " + CType(1, String), True)
-        _buffer = _buffer + GenerateChapter("          88 WS03-EMPTY-INPUT-FILE", "VALUE " + CType(2, String), True)
-        _buffer = _buffer + GenerateChapter("          88 WS03-INVALID-FILE-NUMBER", "VALUE " + CType(3, String), True)
+        _buffer = _buffer + GenerateChapter("          88 WS03-INVALID-OPEN-INPUT-FILE", "VALUE 1", True)
+        _buffer = _buffer + GenerateChapter("          88 WS03-EMPTY-INPUT-FILE", "VALUE 2", True)
+        _buffer = _buffer + GenerateChapter("          88 WS03-INVALID-FILE-NUMBER", "VALUE 3", True)
         _buffer = _buffer + GenerateChapter("       05 FILLER", "PIC X(30)", False)
         _buffer = _buffer + Space(TITLE_POSITION) + "VALUE ' Description: '." + vbCrLf
         _buffer = _buffer + GenerateChapter("       05 WS03-EXCEPTION-MESSAGE", "PIC X(30)", True)
@@ -544,7 +544,7 @@ Public Class MainForm
                 vIXY = "I0" & CType(i, String)
                 ' Section letters follow the file number: file 1 gives CA-READ-I01 and file 5
                 ' gives CE-READ-I05.
-                vCXY = "C" & CType(Chr(Asc("A") + i - 1), String)
+                vCXY = "C" & Chr(Asc("A") + i - 1)
                 _buffer = _buffer + _LeadingSpaces + "        WHEN IX01-CURRENT-FILE = CO02-" + vIXY + "-FILE-NUMBER" + vbCrLf
                 _buffer = _buffer + _LeadingSpaces + "             PERFORM " + vCXY + "-READ-" + vIXY & vbCrLf
             Next i
@@ -561,7 +561,7 @@ Public Class MainForm
             Dim vFileDescription As String
             For i = 1 To _NumberOfFiles
                 vIXY = "I0" & CType(i, String)
-                vCXY = "C" & CType(Chr(Asc("A") + i - 1), String)
+                vCXY = "C" & Chr(Asc("A") + i - 1)
                 vFileDescription = GetTextboxContent("FileName", i)
 
                 _buffer = _buffer + _SeparationLine
@@ -739,7 +739,7 @@ Public Class MainForm
         ' spaces falls in the indicator column 7 and turns the line into a comment.
         _PrefixSpaces = Space(6)
         _LeadingSpaces = _PrefixSpaces + Space(1)
-        _SeparationLine = Space(6) + "*---------------------------------------------------------------" + vbCrLf
+        _SeparationLine = _PrefixSpaces + "*---------------------------------------------------------------" + vbCrLf
         'Keys
         _NumberOfKeys = CType(NumberOfBreakpointsNumericUpDown.Value, Integer)
 
@@ -1118,7 +1118,7 @@ Public Class MainForm
         SequentialRadioButton.Checked = True
         ' The saved key count was written from this same control, so it stays within the control's
         ' range of 1 to 5.
-        NumberOfBreakpointsNumericUpDown.Value = CType(GetSetting(appname:="GenCobol", section:="Keys", key:="NumberOfKeys", [default]:=CType(1, String)), Decimal)
+        NumberOfBreakpointsNumericUpDown.Value = CType(GetSetting(appname:="GenCobol", section:="Keys", key:="NumberOfKeys", [default]:="1"), Decimal)
         Dim i As Integer
         For i = 1 To MAX_NUMBER_OF_KEYS
             'Retrieve key
@@ -1128,7 +1128,7 @@ Public Class MainForm
             vTextbox.Text = GetSetting(appname:="GenCobol", section:="Keys", key:="Pic" + CType(i, String), [default]:="")
         Next
         Dim vNumberOfFiles As Integer
-        vNumberOfFiles = CType(GetSetting(appname:="GenCobol", section:="Files", key:="NumberOfFiles", [default]:=CType(2, String)), Integer)
+        vNumberOfFiles = CType(GetSetting(appname:="GenCobol", section:="Files", key:="NumberOfFiles", [default]:="2"), Integer)
         ' The saved count can be 1, while the control accepts only 2 to 5, so the value is raised
         ' to at least 2 before it is assigned.
         NumberOfFilesNumericUpDown.Value = Math.Max(vNumberOfFiles, 2)
