@@ -870,8 +870,7 @@ Public Class MainForm
             Else
                 For Each vSubControl As Control In vControl.Controls
                     If vSubControl.Name = vName Then
-                        vTextbox = DirectCast(vSubControl, TextBox)
-                        Return vTextbox
+                        Return DirectCast(vSubControl, TextBox)
                     End If
                 Next
             End If
@@ -891,8 +890,7 @@ Public Class MainForm
             Else
                 For Each vSubControl As Control In vControl.Controls
                     If vSubControl.Name = vName Then
-                        vLabel = DirectCast(vSubControl, Label)
-                        Return vLabel
+                        Return DirectCast(vSubControl, Label)
                     End If
                 Next
             End If
