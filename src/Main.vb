@@ -1,6 +1,6 @@
 Module Main
 	''' <summary>
-	''' The power pack application's main entrypoint
+	''' The application's main entrypoint
 	''' </summary>
 	Sub Main()
 
