@@ -974,7 +974,7 @@ Public Class MainForm
         GenerateButton.Enabled = EnableGenerateButton()
     End Sub
 
-    Private Sub FileName1TextBoxTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileName1TextBox.TextChanged
+    Private Sub FileName1TextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileName1TextBox.TextChanged
         GenerateButton.Enabled = EnableGenerateButton()
     End Sub
 
