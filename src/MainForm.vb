@@ -67,8 +67,8 @@ Public Class MainForm
             _NumberOfFiles = CType(NumberOfFilesNumericUpDown.Value, Integer)
             ' With N files, boxes 2 to N are shown and the rest hidden. For N = 5 the second call
             ' runs from 6 to 5 and does nothing.
-            MakeFilesVisible(2, CType(NumberOfFilesNumericUpDown.Value, Integer), True)
-            MakeFilesVisible(CType(NumberOfFilesNumericUpDown.Value + 1, Integer), MAX_NUMBER_OF_FILES, False)
+            MakeFilesVisible(2, _NumberOfFiles, True)
+            MakeFilesVisible(_NumberOfFiles + 1, MAX_NUMBER_OF_FILES, False)
         End If
 
         If SequentialRadioButton.Checked Then
